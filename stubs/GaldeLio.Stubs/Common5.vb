@@ -11,6 +11,22 @@ Namespace GaldeLio.Common5
         Public Shared Property LogFile As String = Path.Combine(Path.GetTempPath(), "GaldeLioDebug.log")
         Private Shared ReadOnly _Lock As New Object
 
+        Public Shared Sub EnterMethod(Optional text As String = "", <CallerMemberName> Optional caller As String = "")
+            Write($"> {caller} {text}")
+        End Sub
+
+        Public Shared Sub ExitMethod(Optional text As String = "", <CallerMemberName> Optional caller As String = "")
+            Write($"< {caller} {text}")
+        End Sub
+
+        Public Shared Sub Append(text As String, mode As Integer, indent As DebugIndent)
+            If DebugMode >= mode Then Write(text)
+        End Sub
+
+        Public Shared Sub ReportError(action As String, ex As Exception, silentMode As Boolean)
+            DebugFunctions.ReportError(action, ex, silentMode)
+        End Sub
+
         Friend Shared Sub Write(text As String)
             If DebugMode = 0 Then Exit Sub
             SyncLock _Lock
@@ -21,6 +37,13 @@ Namespace GaldeLio.Common5
             End SyncLock
         End Sub
     End Class
+
+    Public Enum DebugIndent
+        None
+        Indent
+        Outdent
+        ResetIndent
+    End Enum
 
     Public Class BRDebug
         ''' <summary>Logs the entry and returns the mode the matching ExitMethod logs at.</summary>
@@ -42,7 +65,7 @@ Namespace GaldeLio.Common5
         End Sub
     End Class
 
-    Public Module DebugFunctions
+    Partial Public Module DebugFunctions
         Public Sub InitDebug(customFilePart As String, customFilePaths As List(Of String), mode As Integer)
             ___BRDebug.LogFile = Path.Combine(Path.GetTempPath(), $"GaldeLioDebug-{customFilePart}.log")
             ___BRDebug.DebugMode = mode
@@ -66,6 +89,10 @@ Namespace GaldeLio.Common5
 
         Public Sub Append(text As String)
             ___BRDebug.Write(text)
+        End Sub
+
+        Public Sub Debug(text As String, Optional reason As String = "", <CallerMemberName> Optional caller As String = "")
+            ___BRDebug.Write($"{caller} {text} {reason}")
         End Sub
 
         Public Sub AppendException2(ex As Exception)
@@ -131,4 +158,24 @@ Namespace GaldeLio.Common5.Metrics
         End Sub
     End Class
 
+End Namespace
+
+Namespace GaldeLio.Common5
+    Public Class ___BRGeneral
+        Public Shared Function CheckFileExists(fileName As String) As Boolean
+            Return DebugFunctions.CheckFileExists(fileName)
+        End Function
+    End Class
+End Namespace
+
+Namespace GaldeLio.Common5
+    ' The folders that every program of the suite shares.
+    Public Class SharedSettings
+        Public Property MyriadLocalFileDirectory As String
+        Public Property FileLocations As New FileLocationsClass
+
+        Public Class FileLocationsClass
+            Public Property Users As String
+        End Class
+    End Class
 End Namespace

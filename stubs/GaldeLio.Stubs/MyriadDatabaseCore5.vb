@@ -5,11 +5,17 @@ Imports System.Runtime.Serialization
 Namespace GaldeLio.MyriadDatabaseCore5
 
     Public Class LogItem
+        Public Property Reference As Integer
+        Public Property ItemSequence As LogItemSequence
         Public Property EstimatedStartDateTimeUtc As Date
         Public Property ActualLength As TimeSpan
+        Public Property MediaId As Integer
+        Public Property ItemType As MyriadMediaEngineCore5.MyriadItemTypes
+        Public Property MediaItem As MyriadMediaEngineCore5.MediaItem
 
         Public Enum AdditionalInfoEnum
             None
+            MediaClassification
         End Enum
     End Class
 
@@ -18,6 +24,7 @@ Namespace GaldeLio.MyriadDatabaseCore5
     End Class
 
     Public Structure LogItemSequence
+        Public Property Reference As Integer
         Public Property SequenceBase As Integer
     End Structure
 
@@ -30,67 +37,112 @@ Namespace GaldeLio.MyriadDatabaseCore5
         None = 0
     End Enum
 
-    Public Class MediaItem
-        Public Enum AdditionalInfoEnum
-            None
+
+
+
+    Public Structure SyncMediaItemsStruct
+        Public Enum SyncTypeEnum
+            Upload
+            DownloadAllFiles
+            DownloadBoundsFiles
+            DownloadNoFiles
         End Enum
-    End Class
 
-    Public Class MediaItems
-        Inherits List(Of MediaItem)
-    End Class
+        Public Property Item As MyriadMediaEngineCore5.MediaItem
+        Public Property SyncType As SyncTypeEnum
+    End Structure
 
-    Public Enum MediaItemTypes
-        None
-    End Enum
-
-    Public Enum MyriadItemTypes
-        None
+    Public Enum CheckItemsSyncTypeEnum
+        Check
+        CheckAndSync
     End Enum
 
     Public Class MediaRange
     End Class
 
     Public Class SearchMediaParams
+        Public Property AdditionalInfo As MyriadMediaEngineCore5.MediaItem.AdditionalInfoEnum
+        Public Property FilterSummary As String
     End Class
 
     Public Class MyriadUser
+        Public Property Reference As Integer
+        Public Property LoginName As String
+        Public Property LoginDisableMFA As Boolean
+        Public Property IsSystemAccount As Boolean
+        Public Property Preferences As Preferences
+        Public Property MyriadPermissions As MyriadPermissions
+
+        Public Sub CloneInto(target As MyriadUser)
+            target.Reference = Reference
+            target.LoginName = LoginName
+            target.LoginDisableMFA = LoginDisableMFA
+            target.IsSystemAccount = IsSystemAccount
+            target.Preferences = Preferences
+            target.MyriadPermissions = MyriadPermissions
+        End Sub
+
+        ''' <summary>With no directory to read them from, a user gets the default permissions.</summary>
+        Public Sub FillMyriadPermissions()
+            MyriadPermissions = New MyriadPermissions
+        End Sub
+    End Class
+
+    Public Class MyriadPermissions
+        Public Property MediaItems As New MediaItemPermissions
+        Public Property General As New GeneralPermissions
+
+        Public Class MediaItemPermissions
+            Public Property PersonalMediaRangeStartId As Integer
+        End Class
+
+        Public Class GeneralPermissions
+            Public Property CanEditApplicationSettings As Boolean
+        End Class
     End Class
 
     Public Class StationInfo
+        Public Property StationId As Integer
+        Public Property FamilyStationId As Integer
         Public Enum StationTypeEnum
+            All
             Normal
         End Enum
     End Class
 
     Public Class StationSettings
+        Public Property ItemTypeDetails As New Dictionary(Of MyriadMediaEngineCore5.MyriadItemTypes, MyriadItemTypeDetailsClass)
+
+        ''' <summary>The station's details for the item type; a type it has none for gets new defaults.</summary>
+        Public Function GetMyriadItemTypeDetails(itemType As MyriadMediaEngineCore5.MyriadItemTypes) As MyriadItemTypeDetailsClass
+            Dim details As MyriadItemTypeDetailsClass = Nothing
+            If Not ItemTypeDetails.TryGetValue(itemType, details) Then details = New MyriadItemTypeDetailsClass
+            Return details
+        End Function
     End Class
 
-    Public Class StationAttribute
-    End Class
 
-    Public Class StationEnablerCodeInfo
-    End Class
 
     <Flags>
     Public Enum EnablerCodeFeaturesFlags
         None = 0
     End Enum
 
-    Public Class AttributeType
-    End Class
 
-    Public Class AttributeTypeInfo
-    End Class
 
-    Public Class DatabaseDescription
-    End Class
 
     Public Class DatabaseSettings
+        Public Property Media As MediaSettings
+        Public Property MaximumPossibleMediaId As Long
+
+        Public Class MediaSettings
+            Public Property EnablePerStationAttributes As Boolean
+        End Class
+
+        Public Class SmartInfoSettings
+        End Class
     End Class
 
-    Public Class LiveReadScriptInfo
-    End Class
 
     Public Class LocationInfo
         Public Enum SoftwareTypeEnum
@@ -98,11 +150,6 @@ Namespace GaldeLio.MyriadDatabaseCore5
         End Enum
     End Class
 
-    Public Class MediaImage
-        Public Enum ImageTypeEnum
-            None
-        End Enum
-    End Class
 
     Public Class PresetItem
     End Class
@@ -145,9 +192,13 @@ Namespace GaldeLio.MyriadDatabaseCore5
         End Sub
     End Class
 
-    Public Interface ILog
+    Partial Public Interface ILog
         Enum ItemChangeTypeEnum
             Changed
+            Copied
+            Moved
+            Deleted
+            Removed
         End Enum
 
         Class BulkChangeManager
@@ -157,16 +208,27 @@ Namespace GaldeLio.MyriadDatabaseCore5
         End Class
 
         Class ReadItemsResult
+            Public Property LogItems As LogItems
         End Class
 
         Structure UpdateStartTimesStructure
         End Structure
     End Interface
 
-    Public Interface IMedia
+    Partial Public Interface IMedia
         Class SearchMediaResults
+            Public Property Items As MyriadMediaEngineCore5.MediaItems
         End Class
     End Interface
+
+    Public Class OnAirControl
+        Public Enum StatusEnum
+            Off
+        End Enum
+
+        Public Class OnAirControllerInformation
+        End Class
+    End Class
 
     Public Class MyriadLog
         Public Enum FillLogItemChainTypeEnum
@@ -181,9 +243,15 @@ Namespace GaldeLio.MyriadDatabaseCore5
     End Class
 
     Public Class MyriadMedia
+        ' Media files are named after their id, five digits at least: 42 gives "MYR00042".
+        Public Shared Function GetMediaItemFileTitle(mediaId As Integer) As String
+            Return "MYR" & mediaId.ToString("00000", Globalization.CultureInfo.InvariantCulture)
+        End Function
+
         <Flags>
         Public Enum WriteMediaItemFlags
             None = 0
+            CalculateMissingFields = 1
         End Enum
 
         Public Enum AddItemToDeckActionEnum
@@ -257,14 +325,6 @@ Namespace GaldeLio.MyriadDatabaseCore5.Reports.SchedulingReports
     End Class
 End Namespace
 
-Namespace GaldeLio.MyriadDatabaseCore5.OnAirControl
-    Public Enum StatusEnum
-        Off
-    End Enum
-
-    Public Class OnAirControllerInformation
-    End Class
-End Namespace
 
 Namespace GaldeLio.MyriadDatabaseCore5.Presets
     Public Enum PresetTypeEnum
@@ -443,4 +503,33 @@ End Namespace
 Namespace GaldeLio.MyriadDatabaseCore5.News.Bulletins
     Public Class Bulletin
     End Class
+End Namespace
+
+Namespace GaldeLio.MyriadDatabaseCore5.Stations
+    Public Class StationEnablerCodeInfo
+    End Class
+End Namespace
+
+Namespace GaldeLio.MyriadDatabaseCore5.IMyriadViewTile
+    ' A view tile shows one station's data from one database.
+    Public Interface IViewTile
+        Property Database As MyriadDatabaseBase
+        Property StationId As Integer
+    End Interface
+
+    ' A tile that can ask for a log view of its station.
+    Public Interface IViewTileLogEditable
+        Inherits IViewTile
+
+        Event DisplayLogViewRequest(sender As System.Windows.FrameworkElement, e As DisplayLogViewEventArgs)
+
+        Class DisplayLogViewEventArgs
+            Inherits EventArgs
+            Public Property Database As MyriadDatabaseBase
+            Public Property StationId As Integer = -1
+            Public Property SpecificDateTimeUtc As Date = Date.MinValue
+            Public Property Item As LogItem
+            Public Property SpecificItemSequence As LogItemSequence
+        End Class
+    End Interface
 End Namespace

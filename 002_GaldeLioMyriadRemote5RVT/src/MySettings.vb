@@ -1,2 +1,0 @@
-Partial Friend NotInheritable Class MySettings
-End Class
