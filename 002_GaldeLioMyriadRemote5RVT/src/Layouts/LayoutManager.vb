@@ -1,0 +1,10 @@
+Namespace Layouts
+
+    ''' <summary>
+    ''' Keeps the program's layouts. The application holds the one instance that every window
+    ''' shares.
+    ''' </summary>
+    Public Class LayoutManager
+    End Class
+
+End Namespace
