@@ -38,13 +38,20 @@ Namespace GaldeLio.Common5
         ''' <summary>The folder the user typed, or "" when cancelled.</summary>
         Public Shared Function ShowDialog(owner As Object, title As String, startFolder As String) As String
             Dim box As New TextBox With {.Text = startFolder, .MinWidth = 300, .Margin = New Thickness(5)}
+            Return If(ShowInputDialog(title, TryCast(owner, Window), box), box.Text, "")
+        End Function
+
+        ''' <summary>Shows the inputs above an OK button; True when the user clicked OK.</summary>
+        Friend Shared Function ShowInputDialog(title As String, owner As Window, ParamArray inputs As UIElement()) As Boolean
             Dim ok As New Button With {.Content = "OK", .IsDefault = True, .Margin = New Thickness(5)}
             Dim panel As New StackPanel
-            panel.Children.Add(box)
+            For Each element In inputs
+                panel.Children.Add(element)
+            Next
             panel.Children.Add(ok)
-            Dim dialog As New Window With {.Title = title, .Content = panel, .SizeToContent = SizeToContent.WidthAndHeight, .Owner = TryCast(owner, Window)}
+            Dim dialog As New Window With {.Title = title, .Content = panel, .SizeToContent = SizeToContent.WidthAndHeight, .Owner = owner}
             AddHandler ok.Click, Sub() dialog.DialogResult = True
-            Return If(dialog.ShowDialog() = True, box.Text, "")
+            Return dialog.ShowDialog() = True
         End Function
     End Class
 
@@ -164,15 +171,8 @@ Namespace GaldeLio.Multimedia5
         Public Sub ShowFormatChooser(owner As Window, allowedTypes As FormatTypeEnum, sections As FormatChooserSectionEnum)
             Dim types As New ComboBox With {.ItemsSource = [Enum].GetValues(GetType(FormatTypeEnum)).Cast(Of FormatTypeEnum).Where(Function(t) t <> FormatTypeEnum.All).ToList(), .SelectedItem = FormatType, .Margin = New Thickness(5)}
             Dim rate As New TextBox With {.Text = SampleRate.ToString(), .Margin = New Thickness(5)}
-            Dim ok As New Button With {.Content = "OK", .IsDefault = True, .Margin = New Thickness(5)}
-            Dim panel As New StackPanel
-            panel.Children.Add(types)
-            panel.Children.Add(rate)
-            panel.Children.Add(ok)
-            Dim dialog As New Window With {.Title = "Audio format", .Content = panel, .SizeToContent = SizeToContent.WidthAndHeight, .Owner = owner}
-            AddHandler ok.Click, Sub() dialog.DialogResult = True
             Dim newRate As Integer
-            If dialog.ShowDialog() = True AndAlso Integer.TryParse(rate.Text, newRate) Then
+            If GaldeLio.Common5.BrowseForFolder.ShowInputDialog("Audio format", owner, types, rate) AndAlso Integer.TryParse(rate.Text, newRate) Then
                 FormatType = CType(types.SelectedItem, FormatTypeEnum)
                 SampleRate = newRate
             End If
