@@ -115,10 +115,11 @@ Partial Public Class Application
         window.Show()
     End Sub
 
+    ''' <summary>WPF does not wait for this Async Sub, so the settings are saved before the Await.</summary>
     Private Async Sub Application_Exit(sender As Object, e As ExitEventArgs)
         Database?.ServerConnection?.ShutDown()
-        Await TerminateMediaEngineAsync()
         My.Settings.Save()
+        Await TerminateMediaEngineAsync()
     End Sub
 
 #End Region 'Start and exit

@@ -38,7 +38,12 @@ Partial Public Class LoginWindow
             Exit Sub
         End Try
         _Connection.StartTimer()
-        RememberConnection(details)
+        ' A connection that cannot be remembered is reported, and the login goes on.
+        Try
+            RememberConnection(details)
+        Catch ex As Exception
+            ReportError("remembering the connection to the Remote Edit Server", ex, False)
+        End Try
         DialogResult = True
     End Sub
 

@@ -704,19 +704,23 @@ Public Class MyriadDatabaseEmulator
                 If progress.Status = ConversionStatusEnum.Completed Then Exit Do
               Loop
               ' The file is written under a temporary name first, so the cache never holds a
-              ' partly downloaded file.
-              Using download = Await ServerConnection.RemoteMediaFileClient.DownloadMediaFileAsync(request)
-                Using target = File.Create(cache.FullPath & ".tmp")
-                  Await download.FileStream.CopyToAsync(target)
-                End Using
-                metrics("downloadBytes") = download.FileStreamLength
+              ' partly downloaded file. Only the received stream is closed here: the message's own
+              ' Dispose is for the sending side.
+              Dim download = Await ServerConnection.RemoteMediaFileClient.DownloadMediaFileAsync(request)
+              Using source = download.FileStream, target = File.Create(cache.FullPath & ".tmp")
+                Await source.CopyToAsync(target)
               End Using
+              metrics("downloadBytes") = download.FileStreamLength
               File.Delete(cache.FullPath)
               File.Move(cache.FullPath & ".tmp", cache.FullPath)
               ServerConnection.UpdateLastCommunicatedTime()
             End If
             path = cache.FullPath
           Next
+          ''point the item at its playback file in the cache, as the Check branch does
+          playbackFilename = MyriadRvtMediaCache.GetPlaybackCacheMediaFilename(mediaItem.MediaId)
+          mediaItem.MediaLocation = playbackFilename
+          mediaItem.ContentExists = MediaItem.ContentExistsEnum.CachedAll
         Catch ex As Exception
           ServerConnection.ThrowRequestException(ex)
           path = ""
@@ -729,6 +733,7 @@ Public Class MyriadDatabaseEmulator
 
   ''' <summary>
   ''' Sends the item's file to the server as its media file and returns the server's Success.
+  ''' A failed or refused upload is reported and faults the task, so the sync reports False.
   ''' </summary>
   Private Async Function UploadMediaFileAsync(mediaItem As MediaItem, silentMode As Boolean) As Task(Of Boolean)
     Try
@@ -736,11 +741,12 @@ Public Class MyriadDatabaseEmulator
       Using upload As New MediaFileUpload(mediaItem.MediaLocation) With {.MediaId = mediaItem.MediaId, .FileFormat = fileFormat, .SessionId = ServerConnection.RemoteSessionId}
         Dim result = Await ServerConnection.RemoteMediaFileClient.UploadMediaFileAsync(upload)
         ServerConnection.UpdateLastCommunicatedTime()
+        If Not result.Success Then Throw New IOException($"The Remote Edit Server did not accept the file of media item {mediaItem.MediaId}.")
         Return result.Success
       End Using
     Catch ex As Exception
       ServerConnection.ThrowRequestException(ex)
-      Return False
+      Throw
     End Try
   End Function
 

@@ -244,6 +244,9 @@ Public Class RemoteServerConnection
             Dim pingTask = RemoteDataClient.PingAsync()
             Dim completedTask As Task = Await Task.WhenAny(pingTask, Task.Delay(5000))
             If completedTask Is pingTask Then
+                ' A refused or broken connection faults the ping: awaiting it takes that to the
+                ' Catch, where it counts as a failure.
+                Await pingTask
                 ' Only a completed ping resets the failure count and the last-communicated
                 ' time. A failure leaves the time stale, so the next tick, about 5 s later,
                 ' pings again.

@@ -79,6 +79,15 @@ Namespace GaldeLio.Common5
             ___BRDebug.Write($"< {caller} {text}")
         End Sub
 
+        ''' <summary>The form with a mode first: logged only while the debug mode reaches it.</summary>
+        Public Sub EnterMethod(mode As Integer, Optional text As String = "", <CallerMemberName> Optional caller As String = "")
+            EnterMethod2(mode, text, caller)
+        End Sub
+
+        Public Sub ExitMethod(mode As Integer, Optional text As String = "", <CallerMemberName> Optional caller As String = "")
+            ExitMethod2(mode, text, caller)
+        End Sub
+
         Public Sub EnterMethod2(mode As Integer, text As String, <CallerMemberName> Optional caller As String = "")
             If ___BRDebug.DebugMode >= mode Then ___BRDebug.Write($"> {caller} {text}")
         End Sub
@@ -101,8 +110,18 @@ Namespace GaldeLio.Common5
 
         ''' <summary>Logs the error; a program with a user interface shows it as well when not silent.</summary>
         Public Sub ReportError(action As String, ex As Exception, silentMode As Boolean)
-            ___BRDebug.Write($"Error {action}: {ex?.Message}")
-            If Not silentMode Then Console.Error.WriteLine($"Error {action}: {ex?.Message}")
+            Dim text = $"Error {action}: {ex?.Message}"
+            ___BRDebug.Write(text)
+            If silentMode Then Exit Sub
+            Console.Error.WriteLine(text)
+            ' WPF is touched only where a WPF program has already loaded it.
+            If AppDomain.CurrentDomain.GetAssemblies().Any(Function(a) a.GetName().Name = "PresentationFramework") Then ShowError(text)
+        End Sub
+
+        <MethodImpl(MethodImplOptions.NoInlining)>
+        Private Sub ShowError(text As String)
+            Dim app = System.Windows.Application.Current
+            If app IsNot Nothing Then app.Dispatcher.Invoke(Sub() System.Windows.MessageBox.Show(text, "Error", System.Windows.MessageBoxButton.OK, System.Windows.MessageBoxImage.Error))
         End Sub
 
         Public Function CheckFileExists(fileName As String) As Boolean

@@ -138,15 +138,19 @@ Namespace GaldeLio.MyriadMediaEngineCore5
         Public Property ContentExists As ContentExistsEnum
 
         ''' <summary>
-        ''' This item and every item related to it, at any depth, each once; the random generator
-        ''' shuffles the related items of each level.
+        ''' What this item holds, each once: an item without related items gives itself, one with
+        ''' related items gives those, flattened at any depth. The random generator shuffles the
+        ''' related items of each level.
         ''' </summary>
         Public Function GetSelfAndRelatedAsFlattened(randomGenerator As Random, visited As HashSet(Of MediaItem)) As List(Of MediaItem)
             If visited Is Nothing Then visited = New HashSet(Of MediaItem)
             Dim result As New List(Of MediaItem)
             If Not visited.Add(Me) Then Return result
-            result.Add(Me)
-            For Each related In If(RelatedMediaItems, New List(Of MediaItem)).OrderBy(Function(m) randomGenerator.Next())
+            If RelatedMediaItems Is Nothing OrElse RelatedMediaItems.Count = 0 Then
+                result.Add(Me)
+                Return result
+            End If
+            For Each related In RelatedMediaItems.OrderBy(Function(m) randomGenerator.Next())
                 result.AddRange(related.GetSelfAndRelatedAsFlattened(randomGenerator, visited))
             Next
             Return result

@@ -505,5 +505,14 @@ Namespace RESDataClient
         
         <System.Runtime.Serialization.EnumMemberAttribute()>  _
         Pcm = 0
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Mp3 = 1
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Opus = 2
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        All = 255
     End Enum
 End Namespace
