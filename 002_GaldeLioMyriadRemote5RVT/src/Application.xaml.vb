@@ -29,6 +29,8 @@ Partial Public Class Application
     Public Property DirectoryDatabase As GaldeLio.Directory5.DirectoryDatabase
     Public Property Database As MyriadDatabaseEmulator
     Public Property MediaEngine As MediaEngine
+    ''' <summary>The smart-info engines of the open database, which the log views ask.</summary>
+    Public Property SmartInfoEngines As SmartInfoEnginesRemote
     ''' <summary>Where updates are published and the updater keeps its settings.</summary>
     Public Property AutoUpdater As NetSparkle.Sparkle
     Public ReadOnly Property AppMetrics As New GaldeLio.Common5.Metrics.ObjectWatcher(Me)
@@ -103,6 +105,7 @@ Partial Public Class Application
 
         DirectoryDatabase = New GaldeLio.Directory5.DirectoryDatabase(connection.CurrentConnectionDetails.Username)
         MediaEngine = New MediaEngine
+        SmartInfoEngines = New SmartInfoEnginesRemote(Database, Database.DatabaseSettings.SmartInfo)
         Dim window As New MainWindow
         MainWindow = window
         AllMainWindows.Add(window)
@@ -171,6 +174,8 @@ Partial Public Class Application
         'No open log window - Need to create it. Note that it's just one log window - not a full-blown layout.
         Dim iMainWindow = My.Application.MainWindow
         Dim iLogWindow As New LogWindow With {.Owner = iMainWindow}
+        ' The bounds it had when it closes place the next log window.
+        AddHandler iLogWindow.Closing, Sub() Me.LogWindowLastPosition = iLogWindow.RestoreBounds
         With iLogWindow
             .LogView.RemoteMode = True
             ' Off, because the jump is done explicitly after Show below, with "now" only as the
@@ -206,12 +211,14 @@ Partial Public Class Application
     End Sub
 
     ''' <summary>
-    ''' Gives the tile its database and station; a tile that can ask for a log view has that
-    ''' request handled by StationDisplayLogViewEventHandler.
+    ''' Gives the tile its database and station, and a log view the smart-info engines; a tile
+    ''' that can ask for a log view has that request handled by StationDisplayLogViewEventHandler.
     ''' </summary>
     Friend Sub SetupViewTile(tile As IViewTile, database As MyriadDatabaseBase, stationId As Integer)
         tile.Database = database
         tile.StationId = stationId
+        Dim logView = TryCast(tile, LogView)
+        If logView IsNot Nothing Then logView.SmartInfoEngines = SmartInfoEngines
         Dim editable = TryCast(tile, IViewTileLogEditable)
         If editable IsNot Nothing Then
             RemoveHandler editable.DisplayLogViewRequest, AddressOf StationDisplayLogViewEventHandler

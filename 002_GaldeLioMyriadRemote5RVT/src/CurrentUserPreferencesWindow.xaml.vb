@@ -73,6 +73,8 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
     Public Sub New(database As MyriadDatabaseBase, currentUser As MyriadUser)
 
         Me.InitializeComponent()
+        ' The window is its own data context: the preference displays bind to its groups.
+        Me.DataContext = Me
 
         _CurrentUser = currentUser
 
@@ -222,6 +224,7 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
         ' need this event handler otherwise hitting cancel triggers general window close (if there is one) or the old windows.show
 
         _WindowWatcher.UserClickedCancel()
+        Me.DialogResult = False
 
     End Sub
 

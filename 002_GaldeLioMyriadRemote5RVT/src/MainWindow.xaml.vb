@@ -28,7 +28,8 @@ Partial Public Class MainWindow
     End Sub
 
     Private Sub SettingsMenuItem_Click(sender As Object, e As RoutedEventArgs) Handles SettingsMenuItem.Click
-        Call New RemoteVtSettingsWindow(My.Application.RvtSettings) With {.Owner = Me}.ShowDialog()
+        ' Once confirmed, the cache follows the folder that the settings now give.
+        If New RemoteVtSettingsWindow(My.Application.RvtSettings) With {.Owner = Me}.ShowDialog() = True Then MyriadRvtMediaCache.CachePath = My.Application.Database.GetCachePath()
     End Sub
 
     Private Sub PreferencesMenuItem_Click(sender As Object, e As RoutedEventArgs) Handles PreferencesMenuItem.Click

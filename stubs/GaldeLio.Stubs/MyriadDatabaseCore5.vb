@@ -134,6 +134,7 @@ Namespace GaldeLio.MyriadDatabaseCore5
     Public Class DatabaseSettings
         Public Property Media As MediaSettings
         Public Property MaximumPossibleMediaId As Long
+        Public Property SmartInfo As SmartInfoSettings
 
         Public Class MediaSettings
             Public Property EnablePerStationAttributes As Boolean

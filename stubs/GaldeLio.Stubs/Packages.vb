@@ -4,6 +4,8 @@ Imports System.Windows
 Imports System.Windows.Input
 Imports System.Windows.Media
 
+<Assembly: Markup.XmlnsDefinition("urn:gong-wpf-dragdrop", "GongSolutions.Wpf.DragDrop")>
+
 Namespace NetSparkle
     ''' <summary>Where the auto-updater keeps its settings.</summary>
     Public Class RegistryConfiguration
@@ -74,6 +76,70 @@ Namespace GongSolutions.Wpf.DragDrop
         Sub DragOver(dropInfo As IDropInfo)
         Sub Drop(dropInfo As IDropInfo)
     End Interface
+
+    ''' <summary>
+    ''' Attached properties that make an element a drop target: its DropHandler is handed WPF's
+    ''' DragOver and Drop, with the dragged data and the element under the pointer. A handler that
+    ''' sets NotHandled leaves the event to WPF's default handling.
+    ''' </summary>
+    Public NotInheritable Class DragDrop
+        Public Shared ReadOnly IsDropTargetProperty As DependencyProperty = DependencyProperty.RegisterAttached("IsDropTarget", GetType(Boolean), GetType(DragDrop), New PropertyMetadata(False, AddressOf IsDropTargetChanged))
+        Public Shared ReadOnly DropHandlerProperty As DependencyProperty = DependencyProperty.RegisterAttached("DropHandler", GetType(IDropTarget), GetType(DragDrop))
+
+        Public Shared Function GetIsDropTarget(element As UIElement) As Boolean
+            Return CBool(element.GetValue(IsDropTargetProperty))
+        End Function
+
+        Public Shared Sub SetIsDropTarget(element As UIElement, value As Boolean)
+            element.SetValue(IsDropTargetProperty, value)
+        End Sub
+
+        Public Shared Function GetDropHandler(element As UIElement) As IDropTarget
+            Return CType(element.GetValue(DropHandlerProperty), IDropTarget)
+        End Function
+
+        Public Shared Sub SetDropHandler(element As UIElement, value As IDropTarget)
+            element.SetValue(DropHandlerProperty, value)
+        End Sub
+
+        Private Shared Sub IsDropTargetChanged(d As DependencyObject, e As DependencyPropertyChangedEventArgs)
+            Dim element = CType(d, UIElement)
+            element.AllowDrop = CBool(e.NewValue)
+            RemoveHandler element.DragOver, AddressOf Element_DragOver
+            RemoveHandler element.Drop, AddressOf Element_Drop
+            If element.AllowDrop Then
+                AddHandler element.DragOver, AddressOf Element_DragOver
+                AddHandler element.Drop, AddressOf Element_Drop
+            End If
+        End Sub
+
+        Private Shared Sub Element_DragOver(sender As Object, e As DragEventArgs)
+            HandToDropHandler(sender, e, Sub(handler, info) handler.DragOver(info))
+        End Sub
+
+        Private Shared Sub Element_Drop(sender As Object, e As DragEventArgs)
+            HandToDropHandler(sender, e, Sub(handler, info) handler.Drop(info))
+        End Sub
+
+        Private Shared Sub HandToDropHandler(sender As Object, e As DragEventArgs, handOn As Action(Of IDropTarget, IDropInfo))
+            Dim element = CType(sender, UIElement)
+            Dim handler = GetDropHandler(element)
+            If handler Is Nothing Then Exit Sub
+            Dim formats = e.Data.GetFormats()
+            Dim info As New DropInfo With {
+                .Data = If(formats.Length = 0, Nothing, e.Data.GetData(formats(0))),
+                .VisualTarget = TryCast(element.InputHitTest(e.GetPosition(element)), UIElement)}
+            handOn(handler, info)
+            If Not info.NotHandled Then e.Handled = True
+        End Sub
+
+        Private Class DropInfo
+            Implements IDropInfo
+            Public Property Data As Object Implements IDropInfo.Data
+            Public Property VisualTarget As UIElement Implements IDropInfo.VisualTarget
+            Public Property NotHandled As Boolean Implements IDropInfo.NotHandled
+        End Class
+    End Class
 End Namespace
 
 Namespace Xceed.Wpf.Toolkit.Core.Utilities

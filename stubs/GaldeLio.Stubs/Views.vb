@@ -18,7 +18,10 @@ Namespace GaldeLio.MyriadPlayoutCore5.Ui
     Public Class TilePreferences
     End Class
 
-    ''' <summary>Lists a station's log items from the log that the database shares for it.</summary>
+    ''' <summary>
+    ''' Lists a station's log items from the log that the database shares for it; the selected
+    ''' item's smart information, from its station's engine, is shown as the list's tooltip.
+    ''' </summary>
     Public Class LogView
         Inherits ListBox
         Implements IViewTileLogEditable
@@ -28,6 +31,13 @@ Namespace GaldeLio.MyriadPlayoutCore5.Ui
         Public Property RemoteMode As Boolean
         Public Property AutoJumpToNowOnStartup As Boolean = True
         Public Property TilePreferences As TilePreferences
+        Public Property SmartInfoEngines As SmartInfo.SmartInfoEngines
+
+        Private Async Sub LogView_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles Me.SelectionChanged
+            Dim item = TryCast(SelectedItem, LogItem)
+            If item Is Nothing OrElse SmartInfoEngines Is Nothing Then Exit Sub
+            ToolTip = Await SmartInfoEngines.GetEngine(StationId, True).DisplayLogItemAsync(item, True, System.Threading.CancellationToken.None, True)
+        End Sub
 
         Public Event DisplayLogViewRequest(sender As FrameworkElement, e As IViewTileLogEditable.DisplayLogViewEventArgs) Implements IViewTileLogEditable.DisplayLogViewRequest
 
