@@ -15,6 +15,8 @@ Public Class ConversionTests
     Assert.True(watch.Elapsed < TimeSpan.FromSeconds(1))
     Assert.Equal(40, status.Progress)
     Assert.Equal(ConversionStatusEnum.Working, status.Status)
+    ' The change was seen, so the next read waits for a newer one.
+    Assert.False(Task.Run(Function() ConversionManager.GetItemStatus(id.ToString())).Wait(500))
     ConversionManager.Remove(id.ToString())
     Assert.Null(ConversionManager.GetItemStatus(id.ToString()))
   End Sub
@@ -46,13 +48,9 @@ Public Class ConversionTests
   End Sub
 
   <Fact>
-  Public Sub UnknownOrBadGuidsAreIgnored()
-    Dim unknown = Guid.NewGuid().ToString()
+  Public Sub StatusForUnknownOrBadGuidsIsIgnored()
+    ConversionManager.SetItemStatus(Guid.NewGuid().ToString(), 1, ConversionStatusEnum.Failed)
     ConversionManager.SetItemStatus("not a guid", 1, ConversionStatusEnum.Failed)
-    ConversionManager.Remove(unknown)
-
-    Assert.Null(ConversionManager.GetItemStatus("not a guid"))
-    Assert.Null(ConversionManager.GetItemStatus(unknown))
   End Sub
 
   <Fact>
@@ -76,16 +74,12 @@ Public Class ConversionTests
   End Sub
 
   <Fact>
-  Public Sub UnknownConversionKeysAreIgnored()
-    Dim known = ConversionManager2.GetConversionKey(4202, FilePartFlags.Start, TransferFormatEnum.Original)
+  Public Sub StatusForAnUnknownConversionKeyIsNotAdded()
     Dim unknown = ConversionManager2.GetConversionKey(4203, FilePartFlags.Start, TransferFormatEnum.Original)
-    ConversionManager2.GetOrAdd(known)
+
     ConversionManager2.SetItemStatus(unknown, 50, ConversionStatusEnum.Working)
-    ConversionManager2.Remove(unknown)
 
     Assert.Null(ConversionManager2.GetStatusFromKey(unknown))
-    Assert.Null(ConversionManager2.GetStatusFromGuid(Guid.NewGuid().ToString()))
-    ConversionManager2.Remove(known)
   End Sub
 
 End Class

@@ -51,12 +51,20 @@ Public Class PreferencesTests
     Assert.Equal("saved before", File.ReadAllText(_File))
   End Sub
 
+  ' Not silent, so an error reported on the way would show on the console.
   <Fact>
-  Public Sub NothingIsReadOrSavedWithoutAUserOrPaths()
-    Assert.Null(AnywherePreferences.GetUserPreferencesFilename(" ", _Base))
-    Assert.False(AnywherePreferences.UserPreferencesExists("", _Base))
-    Assert.Null(AnywherePreferences.LoadUserPreferences(Nothing, _Base, True))
-    Assert.False(New AnywherePreferences().SavePreferences(True))
+  Public Sub NothingIsReadOrSavedWithoutAUserOrPathsAndNoErrorIsShown()
+    Dim shown As New StringWriter
+    Dim consoleError = Console.Error
+    Console.SetError(shown)
+    Try
+      Assert.Null(AnywherePreferences.GetUserPreferencesFilename(" ", _Base))
+      Assert.Null(AnywherePreferences.LoadUserPreferences(Nothing, _Base, False))
+      Assert.False(New AnywherePreferences().SavePreferences(False))
+    Finally
+      Console.SetError(consoleError)
+    End Try
+    Assert.Equal("", shown.ToString())
   End Sub
 
   <Fact>

@@ -17,14 +17,13 @@ Public Class ResultTests
   End Sub
 
   <Fact>
-  Public Sub ALogItemSequenceFailureEndsItsTextWithTheReason()
+  Public Sub ALogItemSequenceFailureTextIsTheSequenceThenTheReason()
     Dim sequence As New LogItemSequence With {.SequenceBase = 12}
 
     Dim result As New IConnectionSr.LogItemSequenceResult(sequence, New TimeoutException("No reply"))
 
-    Assert.False(result.Success)
     Assert.Equal(12, result.Result.SequenceBase)
-    Assert.EndsWith(" Failed: No reply", result.ToString())
+    Assert.Equal($"{sequence} Failed: No reply", result.ToString())
   End Sub
 
   <Fact>

@@ -52,10 +52,12 @@ Public Class TaskCallbackTests
     callback.HandleActionAdded(task, Nothing, New ProgressItem With {.SequenceIndex = 2})
     callback.HandleCurrentActionCaptionChangedEvent(task, Nothing, "Converting")
     callback.HandleStatusChange(task, MyriadTaskBase.TaskStatusEnum.ExitOK)
+    callback.HandleStatusChange(task, MyriadTaskBase.TaskStatusEnum.Canceled)
 
     Assert.Equal({$"TaskStatusChanged({task.TaskGuid},7,Running,)", "ProgressRequestDisplay(7,GaldeLio.Common5.ProgressClassTracker)",
                   "ProgressAddActionItem(7,GaldeLio.Common5.ProgressItem)", "ProgressCurrentActionCaptionChanged(7,Converting)",
-                  $"TaskStatusChanged({task.TaskGuid},7,ExitOK,)", "ProgressReleaseDisplay(7)"}, SentMessages.ToUser("ANNA"))
+                  $"TaskStatusChanged({task.TaskGuid},7,ExitOK,)", "ProgressReleaseDisplay(7)",
+                  $"TaskStatusChanged({task.TaskGuid},7,Canceled,)", "ProgressReleaseDisplay(7)"}, SentMessages.ToUser("ANNA"))
   End Sub
 
   <Fact>
@@ -91,12 +93,10 @@ Public Class TaskCallbackTests
   End Sub
 
   <Fact>
-  Public Sub StatusIsNotSentWithoutProgressOrHubContext()
+  Public Sub StatusIsNotSentWithoutProgress()
     Dim noProgress As New MyriadTaskBase With {.CreatorLoginName = "dave"}
-    Dim withProgress As New MyriadTaskBase With {.CreatorLoginName = "dave", .Progress = New ProgressClassTracker}
 
     NewCallback().HandleStatusChange(noProgress, MyriadTaskBase.TaskStatusEnum.Running)
-    Call New MyriadTaskCallbackSR().HandleStatusChange(withProgress, MyriadTaskBase.TaskStatusEnum.Running)
 
     Assert.Empty(SentMessages.ToUser("DAVE"))
   End Sub

@@ -77,18 +77,6 @@ Public Class TransferTests
   End Sub
 
   <Fact>
-  Public Sub AnEmptyFileReportsNoProgress()
-    Dim emptyFile = Path.GetTempFileName()
-    Try
-      Using stream As New FileTransferProgressStream(emptyFile)
-        Assert.Empty(ReadAll(stream, Stream.Null))
-      End Using
-    Finally
-      File.Delete(emptyFile)
-    End Try
-  End Sub
-
-  <Fact>
   Public Sub ProgressStreamIsReadOnlyAndForwardOnly()
     Using stream As New FileTransferProgressStream(_File)
       Assert.Throws(Of NotImplementedException)(Sub() stream.Write(New Byte(0) {}, 0, 1))

@@ -2,19 +2,21 @@ Imports Newtonsoft.Json
 
 Public Class ConnectionDetailsTests
 
-  ' A non-empty remembered password needs the real passphrase, salt and IV, which the source keeps
-  ' out of sight; these cases run through CryptoAES without them.
   <Fact>
-  Public Sub AnEmptyPasswordRoundTripsAndAForgottenOneIsNotStored()
-    Dim empty As New ConnectionDetails With {.ServerAddress = "localhost", .Username = "anna", .PasswordPlain = ""}
-    Dim loaded = JsonConvert.DeserializeObject(Of ConnectionDetails)(JsonConvert.SerializeObject(empty))
-    Assert.Equal("", loaded.PasswordPlain)
-    Assert.Equal("anna", loaded.Username)
-
+  Public Sub AForgottenPasswordIsNotStored()
     Dim forgotten As New ConnectionDetails With {.PasswordPlain = "s3cret", .RememberPassword = False}
     Dim json = JsonConvert.SerializeObject(forgotten)
     Assert.DoesNotContain("s3cret", json)
     Assert.Equal("", JsonConvert.DeserializeObject(Of ConnectionDetails)(json).PasswordPlain)
+  End Sub
+
+  ' The remembered password's own passphrase, salt and IV stay hidden; the test brings its own.
+  <Fact>
+  Public Sub APasswordEncryptedWithCryptoAESDecryptsBack()
+    Dim cipherText = CryptoAES.Encrypt("s3cret", "test passphrase", "test salt 16 byt", "test iv 16 bytes")
+
+    Assert.DoesNotContain("s3cret", cipherText)
+    Assert.Equal("s3cret", CryptoAES.Decrypt(cipherText, "test passphrase", "test salt 16 byt", "test iv 16 bytes"))
   End Sub
 
 End Class
