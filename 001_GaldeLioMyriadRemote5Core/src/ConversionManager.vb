@@ -54,7 +54,7 @@ End Class
 
 Public Class ConversionManager
     ''' <summary>
-    ''' Shared by all callers and keyed by conversion guid.
+    ''' Shared by all callers and keyed by conversion guid. Each access holds the lock on it.
     ''' </summary>
     Private Shared _Items As New Dictionary(Of Guid, ConversionProgress)
 
@@ -62,7 +62,9 @@ Public Class ConversionManager
         Dim e_Mode As DebugMode = BRDebug.EnterMethod(String.Format("Adding conversion {0}", itemGuid))
 
         ' Dictionary.Add throws if the guid is already registered.
-        _Items.Add(itemGuid, New ConversionProgress)
+        SyncLock _Items
+            _Items.Add(itemGuid, New ConversionProgress)
+        End SyncLock
 
         BRDebug.ExitMethod(e_Mode)
     End Sub
@@ -76,7 +78,9 @@ Public Class ConversionManager
         Dim g As Guid
         Dim IsGuid As Boolean = Guid.TryParse(itemGuid, g)
 
-        If IsGuid AndAlso _Items.ContainsKey(g) Then _Items.Remove(g)
+        SyncLock _Items
+            If IsGuid AndAlso _Items.ContainsKey(g) Then _Items.Remove(g)
+        End SyncLock
 
         BRDebug.ExitMethod(e_Mode)
     End Sub
@@ -88,9 +92,11 @@ Public Class ConversionManager
         Dim g As Guid
         Dim IsGuid As Boolean = Guid.TryParse(itemGuid, g)
 
-        If IsGuid AndAlso _Items.ContainsKey(g) Then
+        SyncLock _Items
+            If IsGuid Then _Items.TryGetValue(g, retVal)
+        End SyncLock
 
-            retVal = _Items(g)
+        If retVal IsNot Nothing Then
 
             ' Long poll: holds the caller up to 2 seconds for a change, then returns the current
             ' values. Returns Nothing for unknown or invalid guids.
@@ -106,11 +112,13 @@ Public Class ConversionManager
         Dim g As Guid
         Dim IsGuid As Boolean = Guid.TryParse(itemGuid, g)
 
-        If IsGuid AndAlso _Items.ContainsKey(g) Then
-            ' Progress and Status are set one after the other; each may wake a waiting reader.
-            _Items(g).Progress = progress
-            _Items(g).Status = status
-        End If
+        SyncLock _Items
+            If IsGuid AndAlso _Items.ContainsKey(g) Then
+                ' Progress and Status are set one after the other; each may wake a waiting reader.
+                _Items(g).Progress = progress
+                _Items(g).Status = status
+            End If
+        End SyncLock
 
     End Sub
 

@@ -49,10 +49,10 @@ Public Class MediaFileDownload
             If disposing Then
                 Dim e_Mode As DebugMode = BRDebug.EnterMethod()
 
+                ' The stream may be a FileTransferProgressStream or, on the receiving side, the
+                ' plain stream that the framework built.
                 If FileStream IsNot Nothing Then
-                    ' FileStream must be a FileTransferProgressStream or Nothing; any other stream
-                    ' type makes this cast throw.
-                    CType(FileStream, FileTransferProgressStream).Dispose()
+                    FileStream.Dispose()
                 End If
 
                 ' Raised only on the first disposing call.

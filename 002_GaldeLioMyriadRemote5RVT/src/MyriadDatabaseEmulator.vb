@@ -704,8 +704,7 @@ Public Class MyriadDatabaseEmulator
                 If progress.Status = ConversionStatusEnum.Completed Then Exit Do
               Loop
               ' The file is written under a temporary name first, so the cache never holds a
-              ' partly downloaded file. Only the received stream is closed here: the message's own
-              ' Dispose is for the sending side.
+              ' partly downloaded file. The received stream is closed once it is copied.
               Dim download = Await ServerConnection.RemoteMediaFileClient.DownloadMediaFileAsync(request)
               Using source = download.FileStream, target = File.Create(cache.FullPath & ".tmp")
                 Await source.CopyToAsync(target)

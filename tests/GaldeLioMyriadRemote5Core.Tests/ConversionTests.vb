@@ -48,6 +48,22 @@ Public Class ConversionTests
   End Sub
 
   <Fact>
+  Public Sub ConversionsAddedFromManyThreadsAtOnceAreAllKept()
+    Dim ids = Enumerable.Range(0, 20000).Select(Function(i) Guid.NewGuid()).ToArray()
+
+    Parallel.ForEach(ids, Sub(id)
+                            ConversionManager.Add(id)
+                            ConversionManager.SetItemStatus(id.ToString(), 100, ConversionStatusEnum.Completed)
+                            Dim removed = Guid.NewGuid()
+                            ConversionManager.Add(removed)
+                            ConversionManager.Remove(removed.ToString())
+                          End Sub)
+
+    Assert.All(ids, Sub(id) Assert.Equal(ConversionStatusEnum.Completed, ConversionManager.GetItemStatus(id.ToString())?.Status))
+    Parallel.ForEach(ids, Sub(id) ConversionManager.Remove(id.ToString()))
+  End Sub
+
+  <Fact>
   Public Sub StatusForUnknownOrBadGuidsIsIgnored()
     ConversionManager.SetItemStatus(Guid.NewGuid().ToString(), 1, ConversionStatusEnum.Failed)
     ConversionManager.SetItemStatus("not a guid", 1, ConversionStatusEnum.Failed)

@@ -64,16 +64,20 @@ Public Class TransferTests
   Public Sub DownloadClosesItsStreamOnceAndNeedsNone()
     Dim download As New MediaFileDownload With {.FileStream = New FileTransferProgressStream(_File)}
     Dim empty As New MediaFileDownload
+    Dim received As New MediaFileDownload With {.FileStream = New MemoryStream(New Byte(9) {})}
     Dim disposedCount = 0
     AddHandler download.Disposed, Sub(s, e) disposedCount += 1
     AddHandler empty.Disposed, Sub(s, e) disposedCount += 1
+    AddHandler received.Disposed, Sub(s, e) disposedCount += 1
 
     download.Dispose()
     download.Dispose()
     empty.Dispose()
+    received.Dispose()
 
-    Assert.Equal(2, disposedCount)
+    Assert.Equal(3, disposedCount)
     Assert.Throws(Of ObjectDisposedException)(Function() download.FileStream.Read(New Byte(9) {}, 0, 10))
+    Assert.False(received.FileStream.CanRead)
   End Sub
 
   <Fact>
