@@ -160,7 +160,7 @@ Partial Public Class Application
                     If e.SpecificDateTimeUtc > Date.MinValue Then
                         Await iLoggingWindow.LogView.JumpToAsync(e.SpecificDateTimeUtc)
                     ElseIf e.Item IsNot Nothing Then
-                        Await iLoggingWindow.LogView.JumpToAsync(e.Item.ItemSequence, 1)
+                        Await iLoggingWindow.LogView.JumpToAsync(e.Item.ItemSequence, 0)
                     ElseIf e.SpecificItemSequence.SequenceBase > 0 Then
                         Await iLoggingWindow.LogView.JumpToAsync(e.SpecificItemSequence, 0)
                     End If

@@ -119,6 +119,9 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
 
                     End With
 
+                End If
+
+                If .Recorders IsNot Nothing Then
                     ' recorders - may change to individual has at the row level
                     With .Recorders
                         RecorderPreferences.UseLevelTrigger = .UseLevelTrigger
@@ -210,7 +213,7 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
 
         ' Saved only after every group is copied back, so the stored preferences include all
         ' edits.
-        _CurrentUser.Preferences.SavePreferences(False)
+        _CurrentUser?.Preferences?.SavePreferences(False)
 
         _WindowWatcher.UserClickedOk()
 

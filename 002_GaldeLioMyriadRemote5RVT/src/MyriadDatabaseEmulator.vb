@@ -482,6 +482,7 @@ Public Class MyriadDatabaseEmulator
       _RemoteLog.StationInfo = stationInfo
       _RemoteLog.StationSettings = GetStationSettings(stationInfo.StationId, silentMode)
     Catch ex As Exception
+      Throw
     End Try
   End Function
 
@@ -612,12 +613,13 @@ Public Class MyriadDatabaseEmulator
       End Try
 
       ''wait for task to complete or fail
-      Dim result As String = Await cacheTask
+      Dim result As String
       Try
-        ' The entry is removed once the task has finished, so a later request starts a fresh
-        ' check rather than reusing an old result.
+        result = Await cacheTask
+      Finally
+        ' The entry is removed once the task has finished or failed, so a later request starts
+        ' a fresh check rather than reusing an old result or error.
         CacheInProgressTasks.TryRemove(mediaItem.MediaId, Nothing)
-      Catch ex As Exception
       End Try
       Return result
     End If
@@ -668,15 +670,12 @@ Public Class MyriadDatabaseEmulator
           Dim allItems = mediaItem.GetSelfAndRelatedAsFlattened(randomGenerator, Nothing)
           If (allItems IsNot Nothing) AndAlso (allItems.Count > 0) Then
             ''create a list of tasks to cache all of the media items
-            Dim tasks = allItems.GroupBy(Function(m) m.MediaId).Select(Function(s) s.First).ToList.Select(Function(x) CheckAndCacheMediaFileAsync(x, CacheEntry.CachePartTypeEnum.Full)) ''create a task for each media item
+            Dim tasks = allItems.Where(Function(m) m.MediaId <> mediaItem.MediaId).GroupBy(Function(m) m.MediaId).Select(Function(s) s.First).ToList.Select(Function(x) CheckAndCacheMediaFileAsync(x, CacheEntry.CachePartTypeEnum.Full)) ''create a task for each media item
 
             If (tasks IsNot Nothing) AndAlso (tasks.Count <> 0) Then
               ' WhenAll waits for every related item. If any of them throws, the exception comes
               ' out of this Await.
-              Dim taskResults As String() = Await Task.WhenAll(tasks)
-              If taskResults IsNot Nothing AndAlso taskResults.Any() Then
-                vbNullString.ToString()
-              End If
+              Await Task.WhenAll(tasks)
             End If
           End If
         End If

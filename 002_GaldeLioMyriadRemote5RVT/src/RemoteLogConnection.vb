@@ -572,9 +572,7 @@ Public Class RemoteLogConnection
     End Function
 
     Public Sub LogActionWithDatesToHistory(eventId As ScheduledLogEventIdsEnum, dateTime1Utc As Date, dateTime2Utc As Date, notes As String, success As Directory5.EventItem.DirectoryEventStatusEnum) Implements ILog.LogActionWithDatesToHistory
-        ' Both UTC dates are converted to local time and formatted with the current culture before
-        ' being forwarded to the fuller overload.
-        LogActionWithDatesToHistory(eventId, dateTime1Utc.ToLocalTime().ToString(), dateTime2Utc.ToLocalTime().ToString(), Nothing, Nothing, notes, success)
+        LogActionWithDatesToHistory(eventId, dateTime1Utc, dateTime2Utc, Nothing, Nothing, notes, success)
     End Sub
 
     Public Sub LogActionWithDatesToHistory(eventId As ScheduledLogEventIdsEnum, dateTime1Utc As Date, dateTime2Utc As Date, firstReference As String, secondReference As String, notes As String, success As Directory5.EventItem.DirectoryEventStatusEnum) Implements ILog.LogActionWithDatesToHistory

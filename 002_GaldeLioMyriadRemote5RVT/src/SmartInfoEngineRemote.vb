@@ -54,8 +54,12 @@ Public Class SmartInfoEngineRemote
             End If
 
             Me.SmartInfo = searchResult
+        Catch ex As OperationCanceledException
+            Throw
         Catch ex As Exception
-
+            _MyriadDatabaseEmulator.ServerConnection.ThrowRequestException(ex)
+            ExitMethod("Failed")
+            Return Nothing
         End Try
 
         ExitMethod("Success")
@@ -98,8 +102,12 @@ Public Class SmartInfoEngineRemote
                 End If
 
                 Me.SmartInfo = searchResult
+            Catch ex As OperationCanceledException
+                Throw
             Catch ex As Exception
-
+                _MyriadDatabaseEmulator.ServerConnection.ThrowRequestException(ex)
+                ExitMethod("Failed")
+                Return Nothing
             End Try
         End If
 
