@@ -17,13 +17,13 @@ Public Class ByteFormatter
         If Bytes < BytesPerKilobyte Then
             formatted = CStr(Bytes) & " bytes"
         ElseIf Bytes < BytesPerMegabyte Then
-            formatted = FormatNumber(Bytes / 1024, 0) & " KB"
+            formatted = FormatNumber(Bytes / BytesPerKilobyte, 0) & " KB"
         ElseIf Bytes < BytesPerGigabyte Then
-            formatted = FormatNumber(Bytes / 1048576, 1) & " MB"
+            formatted = FormatNumber(Bytes / BytesPerMegabyte, 1) & " MB"
         ElseIf Bytes < BytesPerTerabyte Then
-            formatted = FormatNumber(Bytes / 1073741824, 2) & " GB"
+            formatted = FormatNumber(Bytes / BytesPerGigabyte, 2) & " GB"
         ElseIf Bytes < BytesPerPetabyte Then
-            formatted = FormatNumber(Bytes / 1099511627776, 2) & " TB"
+            formatted = FormatNumber(Bytes / BytesPerTerabyte, 2) & " TB"
         Else
             formatted = FormatNumber(Bytes, 0, TriState.UseDefault, TriState.UseDefault, TriState.True) & " bytes"
         End If

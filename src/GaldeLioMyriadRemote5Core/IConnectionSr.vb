@@ -44,7 +44,7 @@ Public Interface IConnectionSr
     ''' <summary>
     ''' Pass in user login details and get back success / failure.
     ''' </summary>
-    Function Login(userName As String, password As String) As booleanResult
+    Function Login(userName As String, password As String) As BooleanResult
 
     ''' <summary>
     ''' Pass in user login details and get back success / failure.
