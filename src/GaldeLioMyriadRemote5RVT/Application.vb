@@ -1,7 +1,6 @@
 Imports NetSparkle
 Imports System.ComponentModel
 Imports System.IO
-Imports System.Runtime.InteropServices
 Imports System.ServiceModel
 Imports System.Threading
 Imports System.Threading.Tasks
@@ -140,10 +139,8 @@ Partial Public Class Application
 
         If Success = False Then
             Try
-                Dim windowsUsername = False
+                Dim windowsUsername = True
                 Dim loginName = ""
-
-                windowsUsername = True
 
                 Try
                     ' With no login-enabled contacts and automatic adding on, a contact is
@@ -234,8 +231,6 @@ Partial Public Class Application
             ' The warning is shown only to users who can edit application settings and only
             ' below Windows major version 10. Answering No hides it from then on.
             If .MyriadPermissions.General.CanEditApplicationSettings AndAlso .Preferences.General.HideOSWarningMessage = False AndAlso Environment.OSVersion.Version.Major < 10 Then
-                Dim OSDescription = RuntimeInformation.OSDescription
-
                 If MessageBox.Show("Warning: You are currently using an older unsupported version of Microsoft Windows. You should now upgrade to Windows 10 or higher." & vbNewLine & vbNewLine &
                                    "This release of Myriad is compatible with this version of Windows but some features are not supported. Future releases may not be compatible with this version of Windows at all." &
                                    vbNewLine & vbNewLine &
@@ -249,10 +244,9 @@ Partial Public Class Application
         ' before the windows are told.
         My.Application.CurrentUser = newUser
 
-        Dim lMainwindowList = My.Application.AllMainWindows
-        lMainwindowList.ForEach(Sub(w As IMainWindowBasic)
-                                    w.ProcessUserLogin(My.Application.CurrentUser)
-                                End Sub)
+        My.Application.AllMainWindows.ForEach(Sub(w As IMainWindowBasic)
+                                                  w.ProcessUserLogin(My.Application.CurrentUser)
+                                              End Sub)
 
         ' Command-line silent runs keep message boxes suppressed.
         If My.Application.CmdLineSilent = False Then

@@ -140,7 +140,6 @@ Partial Public Class Application
                 Dim iLoggingWindow As LogWindow = DirectCast(oWindow, LogWindow)
                 'Check if this is the correct log and station.
                 If iLoggingWindow.LogView.StationId <> e.StationId Then
-                    iLoggingWindow = Nothing
                     Continue For
                 Else
                     ' Failures while showing, restoring or focusing are ignored so the requested
@@ -172,8 +171,7 @@ Partial Public Class Application
         Next
 
         'No open log window - Need to create it. Note that it's just one log window - not a full-blown layout.
-        Dim iMainWindow = My.Application.MainWindow
-        Dim iLogWindow As New LogWindow With {.Owner = iMainWindow}
+        Dim iLogWindow As New LogWindow With {.Owner = My.Application.MainWindow}
         ' The bounds it had when it closes place the next log window.
         AddHandler iLogWindow.Closing, Sub() Me.LogWindowLastPosition = iLogWindow.RestoreBounds
         With iLogWindow

@@ -29,7 +29,7 @@ Public Class SecondaryWindow
 
     ReadOnly Property LayoutManager As LayoutManager
         Get
-            Return My.MyWpfExtension.Application.LayoutManager
+            Return My.Application.LayoutManager
         End Get
     End Property
 
