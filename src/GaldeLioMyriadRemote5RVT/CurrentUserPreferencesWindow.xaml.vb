@@ -233,7 +233,7 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
 
 
 #Region "Handles window.Loaded"
-    Private Sub MediaLibraryWindow_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
+    Private Sub CurrentUserPreferencesWindow_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
         ' WPF formats bound numbers and dates as en-US unless Language is set; this makes them
         ' follow the current thread culture.
         Me.Language = System.Windows.Markup.XmlLanguage.GetLanguage(System.Threading.Thread.CurrentThread.CurrentCulture.Name)
@@ -241,9 +241,5 @@ Partial Public Class CurrentUserPreferencesWindow : Inherits Window : Implements
 
 #End Region
 
-
-#Region "Handle remote server PreAuth"
-
-#End Region
 
 End Class
