@@ -114,9 +114,7 @@ Public Class MyriadDatabaseEmulator
     ' With no station type, this returns Nothing rather than every station.
     If Not stationType.HasValue Then Return Nothing
     Try
-      Dim data = ServerConnection.RemoteDataClient.GetStations(stationType.Value)
-      If data Is Nothing Then Return Nothing
-      Return data
+      Return ServerConnection.RemoteDataClient.GetStations(stationType.Value)
     Catch ex As Exception
       ReportError("reading the list of stations from the Remote Edit Server", ex, False)
     End Try
@@ -130,7 +128,7 @@ Public Class MyriadDatabaseEmulator
 
   Public Overrides Property DatabaseSettings As DatabaseSettings
     Set(value As DatabaseSettings)
-      If (MyBase.DatabaseSettings Is Nothing) OrElse (Not (MyBase.DatabaseSettings).Equals(value)) Then
+      If (MyBase.DatabaseSettings Is Nothing) OrElse (Not MyBase.DatabaseSettings.Equals(value)) Then
         MyBase.DatabaseSettings = value
         NotifyPropertyChanged("DatabaseSettings")
       End If
@@ -290,9 +288,7 @@ Public Class MyriadDatabaseEmulator
                                                         silentMode As Boolean) As Task(Of List(Of StationInfo))
     If Not stationType.HasValue Then Return Nothing
     Try
-      Dim data = Await ServerConnection.RemoteDataClient.GetStationsAsync(stationType.Value)
-      If data Is Nothing Then Return Nothing
-      Return data
+      Return Await ServerConnection.RemoteDataClient.GetStationsAsync(stationType.Value)
     Catch ex As Exception
       ReportError("asynchronously reading the list of stations from the Remote Edit Server", ex, False)
     End Try
@@ -303,10 +299,7 @@ Public Class MyriadDatabaseEmulator
                                                               silentMode As Boolean) As Task(Of StationEnablerCodeInfo)
 
     Try
-      Dim value = Await ServerConnection.RemoteDataClient.ReadStationEnablerCodeAsync(stationId)
-      If value IsNot Nothing Then
-        Return value
-      End If
+      Return Await ServerConnection.RemoteDataClient.ReadStationEnablerCodeAsync(stationId)
     Catch ex As Exception
       ServerConnection.ThrowRequestException(ex)
     End Try
@@ -476,14 +469,10 @@ Public Class MyriadDatabaseEmulator
 #Region " CONNECT/DISCONNET TO STATIONS "
 
   Public Overloads Async Function ConnectToStationAsync(stationInfo As StationInfo, silentMode As Boolean) As Task
-    Try
-      ''should have been called before we get here, but is required if not
-      Await CacheAllStationAttributesAsync()
-      _RemoteLog.StationInfo = stationInfo
-      _RemoteLog.StationSettings = GetStationSettings(stationInfo.StationId, silentMode)
-    Catch ex As Exception
-      Throw
-    End Try
+    ''should have been called before we get here, but is required if not
+    Await CacheAllStationAttributesAsync()
+    _RemoteLog.StationInfo = stationInfo
+    _RemoteLog.StationSettings = GetStationSettings(stationInfo.StationId, silentMode)
   End Function
 
 #End Region ' CONNECT/DISCONNET TO STATIONS
@@ -509,7 +498,6 @@ Public Class MyriadDatabaseEmulator
       Select Case checkType
         Case CheckItemsSyncTypeEnum.Check
           ''make sure that the Media location is set to the local MyriadPlayout5 folder
-          MyriadRvtMediaCache.CreateCacheEntries(item.Item.MediaId)
           Dim filename As String = MyriadRvtMediaCache.GetPlaybackCacheMediaFilename(item.Item.MediaId)
           ' Check only points the item at its playback cache file. Nothing is downloaded or
           ' uploaded.
@@ -652,7 +640,6 @@ Public Class MyriadDatabaseEmulator
 
     Dim properties As New Dictionary(Of String, String)
     Dim metrics As New Dictionary(Of String, Double)
-    Dim ppProgress As ProgressItem
     Dim playbackFilename As String
     properties("mediaItemType") = mediaItem.ItemType.ToString
     properties("mediaContentType") = mediaItem.ContentType.ToString
