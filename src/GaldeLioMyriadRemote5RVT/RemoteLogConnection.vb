@@ -833,11 +833,10 @@ Public Class RemoteLogConnection
             ServerConnection.UpdateLastCommunicatedTime()
 
             Debug("Raising ItemChangedEvent")
-            ' IIf returns Object, so CInt is needed to match the event's enum parameter. A soft
-            ' delete is reported as Removed and a hard delete as Deleted. The event fires whenever
-            ' the call returns without an exception, even when result is False, so handlers should
-            ' re-read rather than assume the item is gone.
-            RaiseEvent ItemChangedEvent(Me, reference, CInt(IIf(softDelete, ItemChangeTypeEnum.Removed, ItemChangeTypeEnum.Deleted)), Nothing)
+            ' A soft delete is reported as Removed and a hard delete as Deleted. The event fires
+            ' whenever the call returns without an exception, even when result is False, so handlers
+            ' should re-read rather than assume the item is gone.
+            RaiseEvent ItemChangedEvent(Me, reference, If(softDelete, ItemChangeTypeEnum.Removed, ItemChangeTypeEnum.Deleted), Nothing)
         Catch ex As Exception
             ServerConnection.ThrowRequestException(ex)
         End Try

@@ -314,9 +314,6 @@ Public Class RemoteMediaConnection
     ''' <param name="additionalInfo">Additional info.</param>
     ''' <returns>Found Media items.</returns>
     Public Async Function ReadItemsAsync(mediaIds As List(Of Integer), attributesStationId As Integer, populateMissingItems As Boolean, additionalInfo As MediaItem.AdditionalInfoEnum) As Threading.Tasks.Task(Of ObjectResult(Of MediaItems)) Implements IMedia.ReadItemsAsync
-        ' Awaiting an already completed task does not yield, so this line never changes which
-        ' thread the read starts on.
-        Await Task.CompletedTask
         Dim mediaItems = Await ReadItemsInternalAsync(mediaIds, populateMissingItems, additionalInfo)
         ' Any failure handled by ThrowRequestException still produces an ObjectResult, wrapping
         ' Nothing.
@@ -378,10 +375,7 @@ Public Class RemoteMediaConnection
     Public Async Function SearchMediaAsync(params As SearchMediaParams) As Threading.Tasks.Task(Of IMedia.SearchMediaResults) Implements IMedia.SearchMediaAsync
         Try
             Dim sw As Stopwatch = Stopwatch.StartNew()
-            Dim retval As IMedia.SearchMediaResults = Nothing
-
-
-            retval = Await _ServerConnection.RemoteDataClient.SearchMediaAsync(params)
+            Dim retval As IMedia.SearchMediaResults = Await _ServerConnection.RemoteDataClient.SearchMediaAsync(params)
 
             sw.Stop()
 
@@ -402,13 +396,7 @@ Public Class RemoteMediaConnection
 
             _ServerConnection.UpdateLastCommunicatedTime()
 
-            ' Both branches give the same result, so a Nothing search result passes straight to
-            ' the caller.
-            If retval IsNot Nothing Then
-                Return retval
-            Else
-                Return Nothing
-            End If
+            Return retval
         Catch wcfex As Exception
             _ServerConnection.ThrowRequestException(wcfex)
             ' Reached only when ThrowRequestException returns without throwing.
@@ -428,11 +416,9 @@ Public Class RemoteMediaConnection
             _ServerConnection.UpdateLastCommunicatedTime()
         Catch wcfex As Exception
             _ServerConnection.ThrowRequestException(wcfex)
-            ' Date.MinValue minus a negative one-second span gives one second after Date.MinValue,
-            ' returned when ThrowRequestException comes back without throwing. The sign matters:
-            ' subtracting a positive span from Date.MinValue would throw
-            ' ArgumentOutOfRangeException inside the Catch.
-            retval = Date.MinValue - TimeSpan.FromSeconds(-1)
+            ' One second after Date.MinValue is returned when ThrowRequestException comes back
+            ' without throwing.
+            retval = Date.MinValue.AddSeconds(1)
         End Try
 
         Return retval

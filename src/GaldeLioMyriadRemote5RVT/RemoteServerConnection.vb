@@ -134,13 +134,10 @@ Public Class RemoteServerConnection
 
                 Return True
 
-            Catch ex2 As TimeoutException
+            Catch ex As TimeoutException
                 Throw New TimeoutException($"A Timeout occurred while attempting to connect to the Myriad Remote Edit Server at '{details.ServerAddress}'.{Environment.NewLine}{Environment.NewLine}Check that Myriad Remote Edit Server is running on the Server.")
-            Catch ex3 As EndpointNotFoundException
+            Catch ex As EndpointNotFoundException
                 Throw New EndpointNotFoundException($"The Server Address '{details.ServerAddress}' could not be resolved.  Check the spelling of the Server Address, and that it is reachable on the network.")
-
-            Catch ex4 As Exception
-                Throw
             End Try
         Catch ex As Exception
             ReportError("logging into the Remote Edit Server", ex, True)
