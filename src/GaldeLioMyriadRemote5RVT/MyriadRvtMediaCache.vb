@@ -2,7 +2,7 @@ Public Class MyriadRvtMediaCache
 
 #Region "Shared Local Variables"
 
-    Private Shared _basePath As String
+    Private Shared _cachePath As String
     Private Shared _LocalAudioFormat As Multimedia5.AudioFormat
 
     Private Shared _partsPath As String
@@ -15,14 +15,14 @@ Public Class MyriadRvtMediaCache
 
     Public Shared Property CachePath As String
         Get
-            Return _basePath
+            Return _cachePath
         End Get
         Set(value As String)
             ' Nothing is ignored and the previous folder is kept; a new path always resets the
             ' Parts subfolder along with it.
             If value IsNot Nothing Then
-                _basePath = value
-                _partsPath = IO.Path.Combine(_basePath, "Parts")
+                _cachePath = value
+                _partsPath = IO.Path.Combine(_cachePath, "Parts")
             End If
         End Set
     End Property
@@ -141,7 +141,7 @@ Public Class MyriadRvtMediaCache
 
         Dim retVal As CacheEntry = Nothing
 
-        Dim cats = New List(Of CacheEntry)
+        Dim candidates = New List(Of CacheEntry)
 
         Dim entries = CreateCacheEntries(mediaId)
 
@@ -151,7 +151,7 @@ Public Class MyriadRvtMediaCache
 
                 Select Case allowedPart
 
-                    Case Is = CachePartRequestEnum.PartOnly
+                    Case CachePartRequestEnum.PartOnly
                         ' Part types are matched by equality, not as flags, so a combined value
                         ' such as Start Or End matches nothing.
                         If e.PartType <> partType Then
@@ -159,7 +159,7 @@ Public Class MyriadRvtMediaCache
 
                         End If
 
-                        cats.Add(e)
+                        candidates.Add(e)
 
                     Case CachePartRequestEnum.FullOnly
                         If e.PartType <> CacheEntry.CachePartTypeEnum.Full Then
@@ -167,15 +167,15 @@ Public Class MyriadRvtMediaCache
 
                         End If
 
-                        cats.Add(e)
+                        candidates.Add(e)
 
 
                     Case Else
                         If e.PartType = CacheEntry.CachePartTypeEnum.Full Then
-                            cats.Add(e)
+                            candidates.Add(e)
 
                         ElseIf e.PartType = partType Then
-                            cats.Add(e)
+                            candidates.Add(e)
 
                         End If
 
@@ -187,8 +187,8 @@ Public Class MyriadRvtMediaCache
 
         ' The sort is stable, so at equal quality a part stays ahead of the full file. PartOrFull
         ' with Start tries start-hi, hi, start-lo, then lo.
-        Dim qSorted = From CacheEntry In cats
-                      Order By CacheEntry.AudioFormat Descending
+        Dim qSorted = From entry In candidates
+                      Order By entry.AudioFormat Descending
 
         For i = 0 To qSorted.Count - 1
             If ___BRGeneral.CheckFileExists(qSorted(i).FullPath) Then
