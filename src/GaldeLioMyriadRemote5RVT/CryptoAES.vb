@@ -56,8 +56,8 @@ Public Class CryptoAES
 
         Try
 
-            Dim ivStringBytes As Byte() = System.Text.Encoding.ASCII.GetBytes(IV)
-            Dim saltStringBytes As Byte() = System.Text.Encoding.ASCII.GetBytes(salt)
+            Dim ivStringBytes As Byte() = Encoding.ASCII.GetBytes(IV)
+            Dim saltStringBytes As Byte() = Encoding.ASCII.GetBytes(salt)
             Dim cipherTextBytes As Byte() = Convert.FromBase64String(cipherText)
             Dim keyBytes As Byte() = New Rfc2898DeriveBytes(password, saltStringBytes, CryptoIterations).GetBytes(CInt(CryptoKeySize / 8))
             Dim plainTextBytes(cipherTextBytes.Length - 1) As Byte

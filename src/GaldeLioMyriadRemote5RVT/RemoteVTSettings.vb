@@ -71,7 +71,7 @@ Public Class RemoteVTSettings
     Public Function LoadProfile(profileName As String, ByVal silentMode As Boolean) As Boolean
         ___BRDebug.EnterMethod("ProfileName:" & profileName)
         ' A null or empty name falls back to the same default as the field.
-        If String.IsNullOrEmpty(profileName) OrElse profileName = "" Then
+        If String.IsNullOrEmpty(profileName) Then
             profileName = "Profile1"
         End If
         Me.ProfileName = profileName
@@ -92,7 +92,6 @@ Public Class RemoteVTSettings
                 Return False
             End Try
             If settingsXdoc IsNot Nothing Then
-                Dim result As Boolean
                 With settingsXdoc
                     Dim cacheElem As XElement = .Root.Elements("cache").FirstOrDefault
                     ' Without a cache element, Cache keeps whatever values it already holds.
@@ -124,11 +123,10 @@ Public Class RemoteVTSettings
                             End If
                         Next
                     End If
-                    result = True
-                    ___BRDebug.ExitMethod("result:" & result.ToString)
+                    ___BRDebug.ExitMethod("result:True")
                     ' Returning here skips the cache folder check below, so that folder is
                     ' created only when no settings file exists.
-                    Return result
+                    Return True
                 End With
             End If
         Else
