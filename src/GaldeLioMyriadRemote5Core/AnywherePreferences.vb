@@ -122,9 +122,9 @@ Public Class AnywherePreferences
       Dim dcs As New DataContractSerializer(GetType(AnywherePreferences))
       ' Writing to the temp file first means a failed write leaves the existing settings file
       ' untouched.
-      Using wraper As New StreamWriter(tempFilename, False)
-        dcs.WriteObject(wraper.BaseStream, Me)
-        wraper.Close()
+      Using writer As New StreamWriter(tempFilename, False)
+        dcs.WriteObject(writer.BaseStream, Me)
+        writer.Close()
       End Using
     Catch ex As Exception
       ReportError($"saving your Myriad Preferences to the file '{_SettingsFilename}'", ex, silentMode)
