@@ -73,7 +73,7 @@ Public Class SecondaryWindow
     End Property
     Private _CurrentUser As MyriadUser
 
-    ReadOnly _WindowWatcher As Object
+    ReadOnly _WindowWatcher As WindowWatcher
 
     Private Sub SecondaryWindow_Loaded(sender As Object, e As RoutedEventArgs) Handles MyBase.Loaded
         ' Binds WPF formatting (dates, numbers) to the thread's current culture. Without this, WPF
