@@ -47,12 +47,12 @@ Public Class StagingFileUpload
 
     Public Sub New(sourceFile As String)
         MyBase.New()
-    EnterMethod2(DebugMode.Maximum, "")
+        EnterMethod2(DebugMode.Maximum, "")
         ' The length is taken once from the local file and sent in a header, because a received
         ' stream may not report its length.
         FileStream = New FileTransferProgressStream(sourceFile)
         FileStreamLength = FileStream.Length
-    ExitMethod2(DebugMode.Normal, "")
+        ExitMethod2(DebugMode.Normal, "")
     End Sub
 
     Public Event Disposed(sender As Object, e As EventArgs)
